@@ -118,6 +118,22 @@ Public Class Form1
         End Select
     End Sub
 
+    Private Sub btnStart_Click(sender As Object, e As EventArgs)
+        bStarted = Not bStarted
+
+        If bStarted Then
+            MeLocation = Location
+            MeSize = Size
+            iBitmapNumber = NumericUpDown_StartIndex.Value
+            SetTriggerKey()
+            LockGUI(True)
+            Timer1.Start()
+        Else
+            Timer1.Stop()
+            LockGUI(False)
+        End If
+    End Sub
+
     Private Sub btnGetDirectory_Click(sender As Object, e As EventArgs) Handles btnGetDirectory.Click
         Dim folderBrowserDlg As New FolderBrowserDialog
 
