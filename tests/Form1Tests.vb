@@ -93,6 +93,9 @@ Public Class Form1Tests
         ' Let the timer see the key released, which rearms capture.
         Pump(250)
         Assert.Equal(expectedFile, form.Text)
+        Using png As New Bitmap(Path.Combine(form.TB_Directory.Text, expectedFile))
+            Assert.Equal(form.Size, png.Size)
+        End Using
     End Sub
 
     <Fact>
@@ -109,21 +112,14 @@ Public Class Form1Tests
         form.btnStart.PerformClick()
 
         PressKey(form, "F2", "shot_7.png")
-        Using png As New Bitmap(Path.Combine(directory, "shot_7.png"))
-            Assert.Equal(form.Size, png.Size)
-        End Using
         ' The second press counts up and replaces the file already there.
         PressKey(form, "F2", "shot_8.png")
-        Using png As New Bitmap(Path.Combine(directory, "shot_8.png"))
-            Assert.Equal(form.Size, png.Size)
-        End Using
 
         ' Stopped and started anew with no prefix: the start index again, and the file is just the number.
         form.btnStart.PerformClick()
         form.TB_Prefix.Text = ""
         form.btnStart.PerformClick()
         PressKey(form, "F2", "7.png")
-        Assert.True(File.Exists(Path.Combine(directory, "7.png")))
         form.btnStart.PerformClick()
         form.Close()
         IO.Directory.Delete(directory, True)
