@@ -75,6 +75,7 @@ Public Class Form1
 
     Private Function ScreenCapture() As Boolean
         ' A zero width or height makes the Bitmap constructor throw.
+        If MapBitmap IsNot Nothing Then MapBitmap.Dispose()
         MapBitmap = New Bitmap(MeSize.Width, MeSize.Height)
 
         Using grfx As Graphics = Graphics.FromImage(MapBitmap)
@@ -135,13 +136,14 @@ Public Class Form1
     End Sub
 
     Private Sub btnGetDirectory_Click(sender As Object, e As EventArgs) Handles btnGetDirectory.Click
-        Dim folderBrowserDlg As New FolderBrowserDialog
+        Using folderBrowserDlg As New FolderBrowserDialog
 
-        folderBrowserDlg.RootFolder = Environment.SpecialFolder.MyComputer
+            folderBrowserDlg.RootFolder = Environment.SpecialFolder.MyComputer
 
-        If folderBrowserDlg.ShowDialog() = DialogResult.OK Then
-            If Directory.Exists(folderBrowserDlg.SelectedPath) Then TB_Directory.Text = folderBrowserDlg.SelectedPath
-        End If
+            If folderBrowserDlg.ShowDialog() = DialogResult.OK Then
+                If Directory.Exists(folderBrowserDlg.SelectedPath) Then TB_Directory.Text = folderBrowserDlg.SelectedPath
+            End If
+        End Using
     End Sub
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
